@@ -403,9 +403,9 @@ Public Class CL_Dados
         If sCat > "" Then s = s + " and f.CdCateg ='" + Sql(sCat) + "' "
         If sQual > "" Then s = s + " and f.NvQual ='" + Sql(sQual) + "' "
         If sCont > "" Then s = s + " and f.TpContr ='" + Sql(sCont) + "' "
-        ' Keeps only employees who already have at least one ForPro row. The clause starts with
+        ' Keeps only employees who have no ForPro row. The clause starts with
         ' And because the earlier fragments always leave a WHERE in place.
-        If bForm Then s += "And exists (Select  NFunc from ForPro as fp where fp.NFunc=f.NFunc) "
+        If bForm Then s += "And not exists (Select  NFunc from ForPro as fp where fp.NFunc=f.NFunc) "
 
         Dim Conn = New Geral.AcessoDados
         Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString

@@ -143,7 +143,7 @@ Public Class CL_Validacoes
         Dim dtDados As DataTable
         Dim ValReturn As New List(Of String)
         Dim CL_Dados As New CL_Dados()
-        dtDados = CL_Dados.LerIniciativa(sCodigo)
+        dtDados = CL_Dados.LerHorario(sCodigo)
         If dtDados.Rows.Count > 0 Then
             ValReturn.Add("1")
             'Caso encontre registo o primeiro da lista é um
