@@ -93,7 +93,7 @@ Namespace Syncfusion.Windows.Forms.Grid.Grouping
         Inherits Control
         Implements ISupportInitialize
 
-        Friend ReadOnly Grade As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersVisible = False}
+        Friend ReadOnly Grade As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .RowHeadersVisible = False, .AutoGenerateColumns = False}
         Friend ReadOnly Barra As New Panel With {.Dock = DockStyle.Top, .Height = 22, .Visible = False}
         Friend FiltroLigado As Boolean
         ' Filter text by column name; it outlives a new DataSource until RecordFilters.Clear().
@@ -150,6 +150,15 @@ Namespace Syncfusion.Windows.Forms.Grid.Grouping
             End Get
             Set(value As Object)
                 Vista = New DataView(CType(value, DataTable))
+                ' The columns are made here, once a table, so that what is set on them stays.
+                Grade.Columns.Clear()
+                For Each dc As DataColumn In Vista.Table.Columns
+                    Dim c As DataGridViewColumn = If(dc.DataType Is GetType(Boolean), New DataGridViewCheckBoxColumn, New DataGridViewTextBoxColumn)
+                    c.Name = dc.ColumnName
+                    c.DataPropertyName = dc.ColumnName
+                    c.HeaderText = dc.ColumnName
+                    Grade.Columns.Add(c)
+                Next
                 Grade.DataSource = Vista
                 Filtra()
                 MontaBarra()
@@ -240,7 +249,7 @@ Namespace Syncfusion.Windows.Forms.Grid.Grouping
 
     Public Class GridTableCellStyleInfo
         Private ReadOnly Estilo As DataGridViewCellStyle
-        ' Bound Boolean columns already show check boxes, and the value is the bound column's own.
+        ' Boolean columns already show check boxes, and the value is the bound column's own.
         Public Property CellType As String
         Public Property ValueMember As String
 
