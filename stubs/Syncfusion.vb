@@ -257,10 +257,7 @@ Namespace Syncfusion.Windows.Forms.Grid.Grouping
             Me.Estilo = estilo
         End Sub
 
-        Public Property Font As GridFontInfo
-            Get
-                Return New GridFontInfo(Estilo.Font)
-            End Get
+        Public WriteOnly Property Font As GridFontInfo
             Set(value As GridFontInfo)
                 Estilo.Font = value.Font
             End Set
@@ -276,19 +273,13 @@ Namespace Syncfusion.Windows.Forms.Grid.Grouping
             Estilo.Alignment = CType(1 << (horizontal + 4 * vertical), DataGridViewContentAlignment)
         End Sub
 
-        Public Property HorizontalAlignment As GridHorizontalAlignment
-            Get
-                Return {GridHorizontalAlignment.Left, GridHorizontalAlignment.Center, GridHorizontalAlignment.Right}(Posicao() Mod 4)
-            End Get
+        Public WriteOnly Property HorizontalAlignment As GridHorizontalAlignment
             Set(value As GridHorizontalAlignment)
                 Alinha({0, 2, 1}(value), Posicao() \ 4)
             End Set
         End Property
 
-        Public Property VerticalAlignment As GridVerticalAlignment
-            Get
-                Return CType(Posicao() \ 4, GridVerticalAlignment)
-            End Get
+        Public WriteOnly Property VerticalAlignment As GridVerticalAlignment
             Set(value As GridVerticalAlignment)
                 Alinha(Posicao() Mod 4, value)
             End Set
