@@ -60,6 +60,7 @@ Public Class FormTests
         Prepara()
         Insere("OPERATINGCOMPANIES", "E1", "Entidade Um")
         Insere("OPERATINGCOMPANIES", "E2", "Entidade Dois")
+        Insere("TRAININGSITUATIONS", "S1", "Concluída")
         NoPrograma(Function(f) {
             Sub()
                 Depois(Sub() Teclas("key", "Down", "Return"))
@@ -68,9 +69,16 @@ Public Class FormTests
             Sub()
                 Assert.Equal("E2", f.Tb_Entidade.Text)
                 Assert.Equal("Entidade Dois", f.Lb_Entidade.Text)
+                ' Situação, where the choice left the focus, needs a code before focus may go back.
+                f.Tb_Sit.Text = "S1"
                 f.Tb_Entidade.Select()
-                Depois(Sub() Teclas("key", "Escape"))
-                Teclas("key", "ctrl+l")
+                Teclas("keydown", "ctrl")
+            End Sub,
+            Sub() Teclas("key", "l"),
+            Sub() Teclas("keyup", "ctrl"),
+            Sub()
+                Assert.Equal("Lista de Entidades", Assert.IsType(Of Geral.Lista)(Form.ActiveForm).Titulo)
+                Teclas("key", "Escape")
             End Sub,
             Sub() Assert.Equal("E2", f.Tb_Entidade.Text)})
     End Sub
