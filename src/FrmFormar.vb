@@ -26,9 +26,11 @@ Public Class FrmFormar
         LocalizationProvider.Provider = New Localizer
         ' Command() gives the whole command line. It is split at the last backslash into a folder,
         ' kept with its trailing "\", and a file name. For example, "C:\Dados\isiFormacao.isi"
-        ' gives "C:\Dados\" and "isiFormacao.isi". A line without a backslash sets neither.
+        ' gives "C:\Dados\" and "isiFormacao.isi". A line without a backslash is the file name alone,
+        ' read from the current folder.
         sCmdLineStr = Command()
         If sCmdLineStr > "" Then
+            sFicheiroisi = sCmdLineStr
             Dim LenStr As Integer
             LenStr = Len(sCmdLineStr)
             For i = LenStr To 1 Step -1
@@ -702,8 +704,9 @@ Public Class FrmFormar
     ''' <summary>
     ''' Drops a second separator. If the text now holds two, the character just before the caret
     ''' (the one just typed) is removed and the caret put back. Example with ",": typing "," at the
-    ''' end of "12,5" gives "12,5,", caret 5, index 4 removed, back to "12,5". Setting Text raises
-    ''' TextChanged again, which then finds one separator and stops.
+    ''' end of "12,5" gives "12,5,", caret 5, index 4 removed, back to "12,5". When that character
+    ''' is not a separator, as after pasting "1,2,3", the last separator is removed instead. Setting
+    ''' Text raises TextChanged again, which removes the next extra one until one is left.
     ''' </summary>
     Private Sub Tb_Horas_TextChanged(ByVal sender As Object, e As EventArgs) Handles Tb_Horas.TextChanged
         Dim FirstSeparator As Integer
@@ -714,7 +717,8 @@ Public Class FrmFormar
             LastSeparator = Tb_Horas.Text.LastIndexOf(DecimalSeparator)
             If Not (FirstSeparator = LastSeparator) Then
                 CursorPosition = Tb_Horas.SelectionStart - 1
-                Tb_Horas.Text = Tb_Horas.Text.Remove(Tb_Horas.SelectionStart - 1, 1)
+                If CursorPosition < 0 OrElse Tb_Horas.Text.Substring(CursorPosition, 1) <> DecimalSeparator Then CursorPosition = LastSeparator
+                Tb_Horas.Text = Tb_Horas.Text.Remove(CursorPosition, 1)
                 Tb_Horas.SelectionStart = CursorPosition
             End If
         End If
@@ -729,7 +733,8 @@ Public Class FrmFormar
             LastSeparator = Tb_Custo.Text.LastIndexOf(DecimalSeparator)
             If Not (FirstSeparator = LastSeparator) Then
                 CursorPosition = Tb_Custo.SelectionStart - 1
-                Tb_Custo.Text = Tb_Custo.Text.Remove(Tb_Custo.SelectionStart - 1, 1)
+                If CursorPosition < 0 OrElse Tb_Custo.Text.Substring(CursorPosition, 1) <> DecimalSeparator Then CursorPosition = LastSeparator
+                Tb_Custo.Text = Tb_Custo.Text.Remove(CursorPosition, 1)
                 Tb_Custo.SelectionStart = CursorPosition
             End If
         End If
@@ -757,8 +762,8 @@ Public Class FrmFormar
 
     ''' <summary>
     ''' Rebuilds the grid from every filter on the screen. Each reload starts all Marca ticks at
-    ''' False, so leaving any filter box discards the current selection. An empty result only hides
-    ''' the grid; the grid keeps its previous DataSource.
+    ''' False, so leaving any filter box discards the current selection. An empty result hides the
+    ''' grid and empties it, so nothing hidden stays ticked.
     ''' </summary>
     Private Sub Bt_Carga_Click(sender As Object, e As EventArgs) Handles Bt_Carga.Click
         Dim Dt As DataTable
@@ -785,6 +790,7 @@ Public Class FrmFormar
             ActGrelhaCampos(DtNew)
         Else
             Grid.Visible = False
+            Grid.DataSource = DtNew
         End If
 
     End Sub
@@ -1204,8 +1210,12 @@ Public Class FrmFormar
                 .TableDescriptor.RecordFilters.Clear()
             End If
 
-            Dim gfilter As GridDynamicFilter = New GridDynamicFilter
-            gfilter.WireGrid(Grid)
+            ' The filter is wired once; later reloads reuse it.
+            Static gfilter As GridDynamicFilter
+            If gfilter Is Nothing Then
+                gfilter = New GridDynamicFilter
+                gfilter.WireGrid(Grid)
+            End If
             .TopLevelGroupOptions.ShowFilterBar = True
 
             Dim Columns As GridColumnDescriptorCollectionEnumerator = .TableDescriptor.Columns.GetEnumerator()

@@ -165,6 +165,12 @@ Public Class FormTests
             Sub()
                 Assert.Equal(1, Mensagens)
                 Assert.Equal({4D, 4D}, From r In Consulta("SELECT NHoras FROM ForPro").Rows.Cast(Of DataRow)() Select CDec(r(0)))
+                marcaDois(f)
+                f.Tb_Horas.Text = "6"
+                f.Tb_Func_1.Text = "9"
+                f.Bt_Carga.PerformClick()
+                f.Bt_Conf.PerformClick()
+                Assert.Equal({4D, 4D}, From r In Consulta("SELECT NHoras FROM ForPro").Rows.Cast(Of DataRow)() Select CDec(r(0)))
             End Sub})
     End Sub
 
@@ -185,7 +191,20 @@ Public Class FormTests
                 Teclas("type", "x")
             End Sub,
             Sub() Teclas("key", "Tab"),
-            Sub() Assert.Equal(0D.ToString("n2"), f.Tb_Custo.Text)})
+            Sub()
+                Assert.Equal(0D.ToString("n2"), f.Tb_Custo.Text)
+                Clipboard.SetText("1" & sep & "2" & sep & "3")
+                f.Tb_Horas.Text = ""
+                f.Tb_Horas.Select()
+                Teclas("key", "ctrl+v")
+            End Sub,
+            Sub()
+                Assert.Equal("1" & sep & "23", f.Tb_Horas.Text)
+                f.Tb_Custo.Text = ""
+                f.Tb_Custo.Select()
+                Teclas("key", "ctrl+v")
+            End Sub,
+            Sub() Assert.Equal("1" & sep & "23", f.Tb_Custo.Text)})
     End Sub
 
     <Fact> Sub Cancelar_LimpaFormacaoFiltrosOuAmbos()
