@@ -170,14 +170,12 @@ Public Class FrmFormar
         BD = Nothing
         Dim SISTEMA As New Geral.Sistema
         SISTEMA = Nothing
-        BD = Nothing
     End Sub
 
     ''' <summary>
     ''' Keeps the Nome of the first company row. An empty table leaves sNomeEmpresa as "".
     ''' </summary>
     Public Sub LerEmpresa()
-        Dim sCode As String = String.Empty
         Dim Dt As DataTable
         Dt = oDados.LerEmpresa()
         If Dt.Rows.Count > 0 Then

@@ -15,7 +15,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -49,7 +48,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -76,7 +74,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -103,7 +100,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -130,7 +126,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -157,7 +152,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -184,7 +178,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -211,7 +204,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -238,7 +230,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -265,7 +256,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -292,7 +282,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -319,7 +308,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -346,7 +334,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -373,7 +360,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -400,7 +386,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
         Try
@@ -429,7 +414,6 @@ Public Class cl_Listas
         Dim CL_Dados As New CL_Dados
         Dim dtDados As New DataTable
         Dim sLin As String = String.Empty
-        Dim sCod As String = String.Empty
         Dim oRec As Record
         Dim sFrm As Geral.Lista = New Geral.Lista
 
