@@ -24,7 +24,7 @@ Public Class CL_Dados
         s += " From OPERATINGCOMPANIES"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerEntidade = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -35,7 +35,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM OPERATINGCOMPANIES order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaEntidades = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -46,7 +46,7 @@ Public Class CL_Dados
         s += " From TRAININGSITUATIONS"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerSituacao = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -57,7 +57,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM TRAININGSITUATIONS order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaSituacoes = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -68,7 +68,7 @@ Public Class CL_Dados
         s += " From TRAININGPERIODS"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerPeriodo = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -79,7 +79,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM TRAININGPERIODS order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaPeriodos = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -90,7 +90,7 @@ Public Class CL_Dados
         s += " From TRAININGACTIONS"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerArea = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -101,7 +101,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM TRAININGACTIONS order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaAreas = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -112,7 +112,7 @@ Public Class CL_Dados
         s += " From TRAININGTYPES"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerModalidade = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -123,7 +123,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM TRAININGTYPES order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaModalidades = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -134,7 +134,7 @@ Public Class CL_Dados
         s += " From TRAININGINITIATIVES"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerIniciativa = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -145,7 +145,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM TRAININGINITIATIVES order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaIniciativas = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -156,7 +156,7 @@ Public Class CL_Dados
         s += " From TRAININGTIMETABLES"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerHorario = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -167,7 +167,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM TRAININGTIMETABLES order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaHorarios = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -178,7 +178,7 @@ Public Class CL_Dados
         s += " From COMPETENCYACHIEVED"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerCertificado = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -189,7 +189,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM COMPETENCYACHIEVED order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaCertificados = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -200,7 +200,7 @@ Public Class CL_Dados
         s += " From COMPETENCYLEVELS"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerNivel = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -211,7 +211,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM COMPETENCYLEVELS order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaNiveis = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -226,7 +226,7 @@ Public Class CL_Dados
         s += " Nome AS Nome "
         s += " FROM Func1 order by NFunc "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaFuncionarios = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -240,7 +240,7 @@ Public Class CL_Dados
         s += " From Estab"
         s += " WHERE Cod = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerEstabelecimento = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -251,7 +251,7 @@ Public Class CL_Dados
         s += " Descr AS Nome "
         s += " FROM Estab order by Cod "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaEstabelecimentos = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -262,7 +262,7 @@ Public Class CL_Dados
         s += " From Departamentos"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerDepartamento = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -273,7 +273,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM Departamentos order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaDepartamentos = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -284,7 +284,7 @@ Public Class CL_Dados
         s += " From CatPro"
         s += " WHERE Cod = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerCategoria = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -295,7 +295,7 @@ Public Class CL_Dados
         s += " Descr AS Nome "
         s += " FROM CatPro order by Cod "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaCategorias = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -306,7 +306,7 @@ Public Class CL_Dados
         s += " From QUALIFICATIONLEVELS"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerQualific = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -317,7 +317,7 @@ Public Class CL_Dados
         s += " Name AS Nome "
         s += " FROM QUALIFICATIONLEVELS order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaQualific = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -328,7 +328,7 @@ Public Class CL_Dados
         s += " From Contr"
         s += " WHERE Cod = N'" + Sql(sCodigo) + "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerContrato = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -339,7 +339,7 @@ Public Class CL_Dados
         s += " Descr AS Nome "
         s += " FROM Contr order by Cod "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaContratos = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -354,7 +354,7 @@ Public Class CL_Dados
         s += " name AS Nome "
         s += " FROM Seccoes where Departamento='" & Sql(sDep) & "' order by Reference "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ListaSeccoes = Conn.DataTable_Get(s)
         Conn = Nothing
 
@@ -370,7 +370,7 @@ Public Class CL_Dados
         s += " From Seccoes"
         s += " WHERE Reference = N'" + Sql(sCodigo) + "' and Departamento='" & Sql(sDep) & "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerSeccao = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -408,7 +408,7 @@ Public Class CL_Dados
         If bForm Then s += "And not exists (Select  NFunc from ForPro as fp where fp.NFunc=f.NFunc) "
 
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         CarregaFunc = Conn.DataTable_Get(s)
         Conn = Nothing
 
@@ -421,7 +421,7 @@ Public Class CL_Dados
 
         s = "SELECT * From Empresa "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerEmpresa = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -435,7 +435,7 @@ Public Class CL_Dados
         s = "select * from forPro "
         s = s + " where  NFunc='" & Sql(sFunc) & "' and Data=Convert(DateTime, '" & Sql(sData) & "',102) and  Tipo='" & Sql(sTipo) & "' and Hora='" & Sql(sHora) & "' "
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         LerForPro = Conn.DataTable_Get(s)
         Conn = Nothing
     End Function
@@ -504,7 +504,7 @@ Public Class CL_Dados
         Next
 
         Dim Conn = New Geral.AcessoDados
-        Conn.ConectionString = Variaveis.mySession.ConnectionString.ToString
+        Conn.ConectionString = Variaveis.mySession.ConnectionString
         ret = Conn.ExecutaSqlEmTransacao(sListSql)
         Conn = Nothing
         Return ret

@@ -145,21 +145,21 @@ Public Class FrmFormar
         Dim sPass As String = String.Empty
         Dim bnomeBase As String = String.Empty
         'Cria Ficheiro de ligacao caso nao exista
-        If System.IO.File.Exists(mySession.FicheiroIni.ToString) = False Then
+        If System.IO.File.Exists(mySession.FicheiroIni) = False Then
             Dim LwBase As New Geral.Base
-            LwBase.Ligacaodados_Criar(mySession.FicheiroIni.ToString)
+            LwBase.Ligacaodados_Criar(mySession.FicheiroIni)
             LwBase = Nothing
         End If
 
         Dim BD As New Geral.Base
         ' mySession receives the connection values only when LigacaoBaseDados returns True. On
         ' False it keeps just FicheiroIni.
-        If BD.LigacaoBaseDados(ConnStr, sServer, sUser, sPass, bnomeBase, mySession.FicheiroIni.ToString) = True Then
+        If BD.LigacaoBaseDados(ConnStr, sServer, sUser, sPass, bnomeBase, mySession.FicheiroIni) = True Then
             With mySession
                 .ConnectionString = ConnStr
-                .Servidor = sServer.ToString
-                .SqlUser = sUser.ToString
-                .SqlPassword = sPass.ToString
+                .Servidor = sServer
+                .SqlUser = sUser
+                .SqlPassword = sPass
                 .NomeBaseDados = bnomeBase
                 ' After a successful connection, FicheiroIni is switched to isiConfirming.isi in
                 ' %PUBLIC%\LORVENO, whatever file was read above. Later users of
@@ -257,7 +257,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Entidades()
         If Resposta > "" Then
-            Tb_Entidade.Text = Resposta.ToString()
+            Tb_Entidade.Text = Resposta
             ' Focus returns to the box and Tab is sent, so its Validating runs on the chosen code,
             ' fills the label and moves on. An empty reply only returns focus.
             Tb_Entidade.Select()
@@ -309,7 +309,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Situacoes()
         If Resposta > "" Then
-            Tb_Sit.Text = Resposta.ToString()
+            Tb_Sit.Text = Resposta
             Tb_Sit.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -357,7 +357,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Periodos()
         If Resposta > "" Then
-            Tb_Per.Text = Resposta.ToString()
+            Tb_Per.Text = Resposta
             Tb_Per.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -403,7 +403,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Areas()
         If Resposta > "" Then
-            Tb_Area.Text = Resposta.ToString()
+            Tb_Area.Text = Resposta
             Tb_Area.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -449,7 +449,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Modalidades()
         If Resposta > "" Then
-            Tb_Modal.Text = Resposta.ToString()
+            Tb_Modal.Text = Resposta
             Tb_Modal.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -496,7 +496,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Iniciativas()
         If Resposta > "" Then
-            Tb_Inic.Text = Resposta.ToString()
+            Tb_Inic.Text = Resposta
             Tb_Inic.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -542,7 +542,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Horarios()
         If Resposta > "" Then
-            Tb_Horario.Text = Resposta.ToString()
+            Tb_Horario.Text = Resposta
             Tb_Horario.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -588,7 +588,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Certificados()
         If Resposta > "" Then
-            Tb_Cert.Text = Resposta.ToString()
+            Tb_Cert.Text = Resposta
             Tb_Cert.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -634,7 +634,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Niveis()
         If Resposta > "" Then
-            Tb_Nivel.Text = Resposta.ToString()
+            Tb_Nivel.Text = Resposta
             Tb_Nivel.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -809,7 +809,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Funcionarios()
         If Resposta > "" Then
-            Tb_Func_1.Text = Resposta.ToString()
+            Tb_Func_1.Text = Resposta
             Tb_Func_1.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -834,7 +834,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Funcionarios()
         If Resposta > "" Then
-            Tb_Func_2.Text = Resposta.ToString()
+            Tb_Func_2.Text = Resposta
             Tb_Func_2.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -883,7 +883,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Estabelecimentos()
         If Resposta > "" Then
-            Tb_Estab.Text = Resposta.ToString()
+            Tb_Estab.Text = Resposta
             Tb_Estab.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -939,7 +939,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Departamentos()
         If Resposta > "" Then
-            Tb_Dep.Text = Resposta.ToString()
+            Tb_Dep.Text = Resposta
             Tb_Dep.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -986,7 +986,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Categorias()
         If Resposta > "" Then
-            Tb_Cat.Text = Resposta.ToString()
+            Tb_Cat.Text = Resposta
             Tb_Cat.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -1034,7 +1034,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Qualific()
         If Resposta > "" Then
-            Tb_Qual.Text = Resposta.ToString()
+            Tb_Qual.Text = Resposta
             Tb_Qual.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -1082,7 +1082,7 @@ Public Class FrmFormar
 
         Resposta = oListas.Contratos()
         If Resposta > "" Then
-            Tb_Cont.Text = Resposta.ToString()
+            Tb_Cont.Text = Resposta
             Tb_Cont.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -1130,9 +1130,9 @@ Public Class FrmFormar
         Dim Resposta As String
 
         ' The list shows the sections of the department in Tb_Dep.
-        Resposta = oListas.Seccoes(Tb_Dep.Text.ToString())
+        Resposta = oListas.Seccoes(Tb_Dep.Text)
         If Resposta > "" Then
-            Tb_Secc.Text = Resposta.ToString()
+            Tb_Secc.Text = Resposta
             Tb_Secc.Select()
             SendKeys.Send("{TAB}")
         Else
@@ -1295,7 +1295,7 @@ Public Class FrmFormar
         Dim Linha As Record
 
         For i = 0 To Grid.Table.Records.Count - 1
-            Linha = Grid.Table.Records.Item(CInt(i))
+            Linha = Grid.Table.Records.Item(i)
 
             If Bt_Marcar.Text = "&Marcar" Then
                 Linha.SetValue("Marca", True)
@@ -1335,7 +1335,7 @@ Public Class FrmFormar
         End If
 
         For i = 0 To Grid.Table.Records.Count - 1
-            Linha = Grid.Table.Records.Item(CInt(i))
+            Linha = Grid.Table.Records.Item(i)
 
             ' Marca is never DBNull here, because Bt_Carga_Click sets it to False on every row it
             ' loads.
