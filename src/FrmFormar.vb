@@ -1227,20 +1227,20 @@ Public Class FrmFormar
 
             .TableDescriptor.Columns("NFunc").Width = 80
             .TableDescriptor.Columns("NFunc").HeaderText = "Cod.Func."
-            .TableDescriptor.Columns("NFunc").Appearance.AnyRecordFieldCell.HorizontalAlignment = CType(0, GridHorizontalAlignment)
-            .TableDescriptor.Columns("NFunc").Appearance.AnyRecordFieldCell.VerticalAlignment = CType(1, GridVerticalAlignment)
+            .TableDescriptor.Columns("NFunc").Appearance.AnyRecordFieldCell.HorizontalAlignment = GridHorizontalAlignment.Left
+            .TableDescriptor.Columns("NFunc").Appearance.AnyRecordFieldCell.VerticalAlignment = GridVerticalAlignment.Middle
             .TableDescriptor.Columns("NFunc").ReadOnly = True
 
             .TableDescriptor.Columns("Nome").Width = 300
             .TableDescriptor.Columns("Nome").HeaderText = "Nome Funcionário"
-            .TableDescriptor.Columns("Nome").Appearance.AnyRecordFieldCell.HorizontalAlignment = CType(0, GridHorizontalAlignment)
-            .TableDescriptor.Columns("Nome").Appearance.AnyRecordFieldCell.VerticalAlignment = CType(1, GridVerticalAlignment)
+            .TableDescriptor.Columns("Nome").Appearance.AnyRecordFieldCell.HorizontalAlignment = GridHorizontalAlignment.Left
+            .TableDescriptor.Columns("Nome").Appearance.AnyRecordFieldCell.VerticalAlignment = GridVerticalAlignment.Middle
             .TableDescriptor.Columns("Nome").ReadOnly = True
 
             .TableDescriptor.Columns("Marca").Width = 38
             .TableDescriptor.Columns("Marca").HeaderText = "Sel."
-            .TableDescriptor.Columns("Marca").Appearance.AnyRecordFieldCell.HorizontalAlignment = CType(2, GridHorizontalAlignment)
-            .TableDescriptor.Columns("Marca").Appearance.AnyRecordFieldCell.VerticalAlignment = CType(1, GridVerticalAlignment)
+            .TableDescriptor.Columns("Marca").Appearance.AnyRecordFieldCell.HorizontalAlignment = GridHorizontalAlignment.Center
+            .TableDescriptor.Columns("Marca").Appearance.AnyRecordFieldCell.VerticalAlignment = GridVerticalAlignment.Middle
             .TableDescriptor.Columns("Marca").Appearance.AnyRecordFieldCell.CellType = GridCellTypeName.CheckBox
             ' Marca shows as a checkbox; its value is read and written by name in Bt_Marcar_Click
             ' and Bt_Conf_Click.
