@@ -143,7 +143,7 @@ Public Class FrmFormar
         Dim sServer As String = String.Empty
         Dim sUser As String = String.Empty
         Dim sPass As String = String.Empty
-        Dim bnomeBase As String = String.Empty
+        Dim sNomeBase As String = String.Empty
         'Cria Ficheiro de ligacao caso nao exista
         If System.IO.File.Exists(mySession.FicheiroIni) = False Then
             Dim LwBase As New Geral.Base
@@ -154,13 +154,13 @@ Public Class FrmFormar
         Dim BD As New Geral.Base
         ' mySession receives the connection values only when LigacaoBaseDados returns True. On
         ' False it keeps just FicheiroIni.
-        If BD.LigacaoBaseDados(ConnStr, sServer, sUser, sPass, bnomeBase, mySession.FicheiroIni) = True Then
+        If BD.LigacaoBaseDados(ConnStr, sServer, sUser, sPass, sNomeBase, mySession.FicheiroIni) = True Then
             With mySession
                 .ConnectionString = ConnStr
                 .Servidor = sServer
                 .SqlUser = sUser
                 .SqlPassword = sPass
-                .NomeBaseDados = bnomeBase
+                .NomeBaseDados = sNomeBase
                 ' After a successful connection, FicheiroIni is switched to isiConfirming.isi in
                 ' %PUBLIC%\LORVENO, whatever file was read above. Later users of
                 ' mySession.FicheiroIni see that path.
